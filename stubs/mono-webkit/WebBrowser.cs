@@ -21,8 +21,9 @@ namespace Mono.WebKit
         // Mono's TextBox takes about a second for each 32 KB of most texts, so it shows only their beginning.
         const int Shown = 32768;
         readonly TextBox view = new TextBox { Multiline = true, ReadOnly = true, Dock = DockStyle.Fill };
-        readonly byte[] chunk = new byte[16384];
-        readonly char[] chars = new char[Encoding.UTF8.GetMaxCharCount(16384)];
+        const int ChunkSize = 16384;
+        readonly byte[] chunk = new byte[ChunkSize];
+        readonly char[] chars = new char[Encoding.UTF8.GetMaxCharCount(ChunkSize)];
         Decoder decoder;
         string loading;
         WebResponse response;

@@ -1,7 +1,6 @@
 Public Class Selvolor
 
     Private Sub Go_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Go.Click
-        Dim URL As String = txt1.Text
         Mybrowser.Navigate(txt1.Text)
     End Sub
 
